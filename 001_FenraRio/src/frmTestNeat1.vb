@@ -370,13 +370,7 @@ L0:
         End If
 
         If LoadOk = True Then
-            ' The section kind is compared case-insensitively. Any kind other than reading or
-            ' writing, including an empty one, opens the speaking screen.
-            If LCase(pSectionKind) = "reading" Or LCase(pSectionKind) = "writing" Then
-                frmTestNeat3.Show()
-            Else
-                frmTestNeat2.Show()
-            End If
+            ShowSection()
             Close()
             Exit Sub
         End If
@@ -384,6 +378,16 @@ L0:
         lblMessege.Text = "문제를 열기 중 문제가 있어 시작할 수 없습니다. 시험을 진행 할 수 없습니다."
 
         panMessge.Visible = True
+    End Sub
+
+    Protected Overridable Sub ShowSection()
+        ' The section kind is compared case-insensitively. Any kind other than reading or
+        ' writing, including an empty one, opens the speaking screen.
+        If LCase(pSectionKind) = "reading" Or LCase(pSectionKind) = "writing" Then
+            frmTestNeat3.Show()
+        Else
+            frmTestNeat2.Show()
+        End If
     End Sub
 
     Private Sub wmpSect_PlayStateChange(ByVal sender As System.Object, ByVal e As AxWMPLib._WMPOCXEvents_PlayStateChangeEvent) Handles wmpSect.PlayStateChange

@@ -1093,7 +1093,7 @@ L0:
     Private Sub picNextEnd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picNextEnd.Click
         Me.panMessge.Visible = False
         If vPrevBool Then
-            frmExStart.Show()
+            frmTestPrev1.Show()
         Else
             frmExEnd.Show()
         End If
