@@ -25,3 +25,48 @@ Public Class LoginTests
         f.Close()
     End Sub
 End Class
+
+Public Class LoginServerTests
+    Private Function Login(ByVal user As String, ByVal examid As String) As frmLogin
+        UseNewFolders()
+        pReTest = False
+        Dim f As New frmLogin
+        f.Show()
+        f.txtUser.Text = user
+        f.txtJumin1.Text = examid
+        Shown.Clear()
+        Click(f.picOK)
+        WaitFor(Function() Shown.Count > 0)
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub KnownExamineeLogsInAndTheDownloadStarts()
+        Login("홍길동", "N2026001")
+        Assert.Equal({"홍길동님 로그인 하였습니다."}, Shown)
+        Assert.Equal("N2026001", pExamID)
+        Assert.Equal("down/", pWebDir)
+        Assert.Equal("neat_3.zip", pWebFile)
+        Assert.Equal("NORBEVO", pNorbevoKind)
+        Assert.True(Application.OpenForms.OfType(Of frmDown).Any() Or Application.OpenForms.OfType(Of frmTestNeat1).Any())
+        Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmTestNeat1).Any()))
+        Assert.True(File.Exists(pExSaveLocation & "\neat_3.zip"))
+        Application.OpenForms.OfType(Of frmTestNeat1).Single().Close()
+    End Sub
+
+    <Fact>
+    Public Sub ErrorReplyShowsTheServersMessageAndNoDownload()
+        Dim f As frmLogin = Login("홍길동", "WRONG")
+        WaitFor(Function() Shown.Count > 1)
+        Assert.Equal("등록된 응시자가 아닙니다. 이름과 응시번호를 확인하십시오.", Shown(0))
+        Assert.False(Application.OpenForms.OfType(Of frmDown).Any())
+        f.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ExamineeWhoSentIsRefused()
+        Dim f As frmLogin = Login("이철수", "N2026002")
+        Assert.Equal({"로그인이 거부 되었습니다. 이미 응시하였거나 유효기간이 지났습니다."}, Shown)
+        f.Close()
+    End Sub
+End Class

@@ -35,3 +35,24 @@ Public Module Ui
         Return True
     End Function
 End Module
+
+''' <summary>The stand-in exam server, started once in the test process, and folders of a test's own.</summary>
+Public Module Server
+    Public ReadOnly Address As String = Start()
+
+    Private Function Start() As String
+        Dim t As New Threading.Thread(Sub() ExamServer.ExamServer.Main({"8124"})) With {.IsBackground = True}
+        t.Start()
+        Threading.Thread.Sleep(500)
+        Return "http://127.0.0.1:8124/"
+    End Function
+
+    ''' <summary>Points the client at the server and at new, empty tester and output folders.</summary>
+    Public Sub UseNewFolders()
+        FenraRio.phttpAdd = Address
+        Dim root As String = Path.Combine(Path.GetTempPath(), "fenrario-" & Guid.NewGuid().ToString("N"))
+        FenraRio.pExSaveLocation = Path.Combine(root, "tester")
+        FenraRio.pExSaveOutput = Path.Combine(root, "output")
+        Directory.CreateDirectory(FenraRio.pExSaveOutput)
+    End Sub
+End Module

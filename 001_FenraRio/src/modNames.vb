@@ -31,7 +31,7 @@ Module modNames
     Public pTestKind As String
     Public pTestmKind As String
 
-    Public pCerCode As String = "CER_CODE_PLACEHOLDER"
+    Public pCerCode As String = "@$#1qaz"
     Public pzipPass() As String = {"ZIP_PASSWORD_1",
                                     "ZIP_PASSWORD_2",
                                     "ZIP_PASSWORD_3",
