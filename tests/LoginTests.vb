@@ -2,6 +2,7 @@ Imports System.Reflection
 Imports FenraRio
 
 Public Class LoginTests
+    Inherits FormTest
     <Fact>
     Public Sub StartsOnFrmLoginWithTheSettingsOfThisMachine()
         Dim app As Object = FenraRio.My.MyProject.Application
@@ -27,6 +28,7 @@ Public Class LoginTests
 End Class
 
 Public Class LoginServerTests
+    Inherits FormTest
     Private Function Login(ByVal user As String, ByVal examid As String) As frmLogin
         UseNewFolders()
         pReTest = False

@@ -56,3 +56,15 @@ Public Module Server
         Directory.CreateDirectory(FenraRio.pExSaveOutput)
     End Sub
 End Module
+
+''' <summary>Closes every form a test left open, so that none is finalized with its browser engine.</summary>
+Public MustInherit Class FormTest
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
+            f.Close()
+        Next
+        WaitFor(Function() Application.OpenForms.Count = 0, 5)
+    End Sub
+End Class
