@@ -25,3 +25,29 @@ Public Class NeatTests
         f.Close()
     End Sub
 End Class
+
+Public Class NeatReadingTests
+    Inherits FormTest
+
+    ''' <summary>The page's WinForms view of its inputs (the stand-in engine's).</summary>
+    Friend Shared Function Inputs(Of T As Control)(ByVal web As WebBrowser) As List(Of T)
+        Return web.Controls(0).Controls.OfType(Of T).ToList()
+    End Function
+
+    Friend Shared Function StartReading() As frmTestNeat3
+        Dim intro As frmTestNeat1 = NeatTests.LogIn(Of frmTestNeat1)("홍길동", "N2026001")
+        Click(intro.picStart)
+        Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmTestNeat3).Any()))
+        Dim f As frmTestNeat3 = Application.OpenForms.OfType(Of frmTestNeat3).Single()
+        Click(f.picGoNext)
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub RadioClickedInThePageIsWhatTheAnswerCheckStores()
+        Dim f As frmTestNeat3 = StartReading()
+        Click(Inputs(Of RadioButton)(f.Web1)(1))
+        Click(f.picGoNext)
+        Assert.Equal(Chr(15) & "2" & Chr(15) & Chr(16) & Chr(16) & Chr(17) & Chr(18), pQuAn(0))
+    End Sub
+End Class

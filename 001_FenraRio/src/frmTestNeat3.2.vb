@@ -410,7 +410,6 @@ errhanle:
                 vFullAn = Mid(vFullAn, 2)
                 If InStrRev(vFullAn, Chr(17)) > 0 Then
                     vInputAns = Strings.Left(vFullAn, InStrRev(vFullAn, Chr(17)) - 1)
-                    vInputAns = Mid(vInputAns, InStrRev(vInputAns, Chr(17)) + 1)
                 Else
 
                     vInputAns = ""
@@ -446,7 +445,7 @@ errhanle:
 
                 If InStrRev(vFullAn, Chr(18)) > 0 Then
                     vTextareaAns = Strings.Left(vFullAn, InStrRev(vFullAn, Chr(18)) - 1)
-                    vTextareaAns = Mid(vTextareaAns, InStrRev(vTextareaAns, Chr(18)) + 1)
+                    vTextareaAns = Mid(vTextareaAns, InStr(vTextareaAns, Chr(18)) + 1)
                 Else
 
                     vTextareaAns = ""

@@ -48,7 +48,7 @@ Partial Public Class frmTestNeat3
                     '여러문제인가?
                     If vmStyle > 1 Then
                         '여러문제 첫번째 문제를 맞히고 있다면..
-                        If vQuN + vmStyle > vQuCount Then
+                        If vQuN + vmStyle - vmStyle2 + 1 > vQuCount Then
                             '다음 파트 있나?
                             If vPaN < vPartCount Then
                                 vPaNs = vPaNs + 1

@@ -677,7 +677,6 @@ L0:
 
             If InStrRev(vQuAnStr, Chr(17)) > 0 Then
                 vAnInputX = Microsoft.VisualBasic.Left(vQuAnStr, InStrRev(vQuAnStr, Chr(17)) - 1)
-                vAnInputX = Microsoft.VisualBasic.Mid(vAnInputX, InStrRev(vAnInputX, Chr(17)) + 1)
             Else
                 vAnInputX = ""
             End If
@@ -698,7 +697,7 @@ L0:
 
             If InStrRev(vQuAnStr, Chr(18)) > 0 Then
                 vAnTextareaX = Microsoft.VisualBasic.Left(vQuAnStr, InStrRev(vQuAnStr, Chr(18)) - 1)
-                vAnTextareaX = Microsoft.VisualBasic.Mid(vAnTextareaX, InStrRev(vAnTextareaX, Chr(18)) + 1)
+                vAnTextareaX = Microsoft.VisualBasic.Mid(vAnTextareaX, InStr(vAnTextareaX, Chr(18)) + 1)
             Else
                 vAnTextareaX = ""
             End If
