@@ -6,7 +6,11 @@ Public Class NeatTests
     Friend Shared Function LogIn(Of T As Form)(ByVal user As String, ByVal examid As String) As T
         UseNewFolders()
         pReTest = False
+        ' A new process's state: one exam per run of the program.
         pStepSe = 0
+        pStepPa = 0
+        pStepQu = 0
+        pExamxmlDS = New DataSet
         Dim f As New frmLogin
         f.Show()
         f.txtUser.Text = user
@@ -31,7 +35,7 @@ Public Class NeatReadingTests
 
     ''' <summary>The page's WinForms view of its inputs (the stand-in engine's).</summary>
     Friend Shared Function Inputs(Of T As Control)(ByVal web As WebBrowser) As List(Of T)
-        Return web.Controls(0).Controls.OfType(Of T).ToList()
+        Return web.Controls.Cast(Of Control).SelectMany(Function(v) v.Controls.OfType(Of T)).ToList()
     End Function
 
     Friend Shared Function StartReading() As frmTestNeat3
@@ -49,5 +53,47 @@ Public Class NeatReadingTests
         Click(Inputs(Of RadioButton)(f.Web1)(1))
         Click(f.picGoNext)
         Assert.Equal(Chr(15) & "2" & Chr(15) & Chr(16) & Chr(16) & Chr(17) & Chr(18), pQuAn(0))
+    End Sub
+End Class
+
+Public Class NeatSectionTests
+    Inherits FormTest
+
+    ''' <summary>Answers the reading section (a radio, two words) and completes it.</summary>
+    Friend Shared Sub SitReading()
+        Dim f As frmTestNeat3 = NeatReadingTests.StartReading()
+        Click(NeatReadingTests.Inputs(Of RadioButton)(f.Web1)(0))
+        Click(f.picGoNext)
+        Dim boxes As List(Of TextBox) = NeatReadingTests.Inputs(Of TextBox)(f.Web1)
+        boxes(0).Text = "go"
+        boxes(1).Text = "the"
+        Click(f.picComplete)
+        Click(f.picYes)
+        Click(f.picNextMsg)
+    End Sub
+
+    <Fact>
+    Public Sub ReadingSectionRunsToTheNextSectionsIntro()
+        SitReading()
+        Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmTestNeat1).Any()))
+        Assert.Equal("listening", pSectionKind)
+        Assert.Equal(Chr(15) & "1" & Chr(15) & Chr(16) & Chr(16) & Chr(17) & Chr(18), pQuAn(0))
+        Assert.Equal(Chr(15) & Chr(15) & Chr(16) & Chr(16) & Chr(17) & "go" & Chr(17) & "the" & Chr(17) & Chr(18), pQuAn(1))
+        Assert.True(File.Exists(pExSaveOutput & "\N2026001_101.nfo"))
+    End Sub
+
+    <Fact>
+    Public Sub ListeningAndSpeakingSectionRecordsAndRunsToTheEnd()
+        SitReading()
+        Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmTestNeat1).Any()))
+        Click(Application.OpenForms.OfType(Of frmTestNeat1).Single().picStart)
+        Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmTestNeat2).Any()))
+        Dim f As frmTestNeat2 = Application.OpenForms.OfType(Of frmTestNeat2).Single()
+        Assert.True(WaitFor(Function() NeatReadingTests.Inputs(Of RadioButton)(f.Web1).Any()))
+        Click(NeatReadingTests.Inputs(Of RadioButton)(f.Web1)(1))
+        Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmExEnd).Any(), 60))
+        Assert.Equal(Chr(15) & "2" & Chr(15) & Chr(16) & Chr(16), pQuAn(2))
+        Assert.Equal("N2026001_4.mp3", pQuAn(3))
+        Assert.True(New FileInfo(pExSaveOutput & "\N2026001_4.mp3").Length > 0)
     End Sub
 End Class

@@ -53,6 +53,7 @@ Public Module Server
         Dim root As String = Path.Combine(Path.GetTempPath(), "fenrario-" & Guid.NewGuid().ToString("N"))
         FenraRio.pExSaveLocation = Path.Combine(root, "tester")
         FenraRio.pExSaveOutput = Path.Combine(root, "output")
+        FenraRio.pExProgram = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "program")
         Directory.CreateDirectory(FenraRio.pExSaveOutput)
     End Sub
 End Module
