@@ -3,9 +3,11 @@ Imports FenraRio
 Public Class NeatTests
     Inherits FormTest
     ''' <summary>Logs in as an examinee of the stand-in server and waits for the section intro.</summary>
-    Friend Shared Function LogIn(Of T As Form)(ByVal user As String, ByVal examid As String) As T
-        UseNewFolders()
+    Friend Shared Function LogIn(Of T As Form)(ByVal user As String, ByVal examid As String, Optional ByVal retest As Boolean = False) As T
+        If Not retest Then UseNewFolders()
         pReTest = False
+        pUseFileName = ""
+        pQuAn = Nothing
         ' A new process's state: one exam per run of the program.
         pStepSe = 0
         pStepPa = 0
@@ -15,6 +17,7 @@ Public Class NeatTests
         f.Show()
         f.txtUser.Text = user
         f.txtJumin1.Text = examid
+        f.chkReTest.Checked = retest
         Click(f.picOK)
         Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of T).Any()))
         Return Application.OpenForms.OfType(Of T).Single()
@@ -82,8 +85,8 @@ Public Class NeatSectionTests
         Assert.True(File.Exists(pExSaveOutput & "\N2026001_101.nfo"))
     End Sub
 
-    <Fact>
-    Public Sub ListeningAndSpeakingSectionRecordsAndRunsToTheEnd()
+    ''' <summary>Sits the NORBEVO exam from login to frmExEnd.</summary>
+    Friend Shared Function SitExam() As frmTestNeat2
         SitReading()
         Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmTestNeat1).Any()))
         Click(Application.OpenForms.OfType(Of frmTestNeat1).Single().picStart)
@@ -92,6 +95,12 @@ Public Class NeatSectionTests
         Assert.True(WaitFor(Function() NeatReadingTests.Inputs(Of RadioButton)(f.Web1).Any()))
         Click(NeatReadingTests.Inputs(Of RadioButton)(f.Web1)(1))
         Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmExEnd).Any(), 60))
+        Return f
+    End Function
+
+    <Fact>
+    Public Sub ListeningAndSpeakingSectionRecordsAndRunsToTheEnd()
+        SitExam()
         Assert.Equal(Chr(15) & "2" & Chr(15) & Chr(16) & Chr(16), pQuAn(2))
         Assert.Equal("N2026001_4.mp3", pQuAn(3))
         Assert.True(New FileInfo(pExSaveOutput & "\N2026001_4.mp3").Length > 0)

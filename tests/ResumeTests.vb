@@ -1,0 +1,43 @@
+Imports FenraRio
+
+Public Class ResumeTests
+    Inherits FormTest
+
+    <Fact>
+    Public Sub ExamClosedInItsSecondSectionResumesThereWithTheFirstSectionsAnswers()
+        NeatSectionTests.SitReading()
+        Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmTestNeat1).Any()))
+        Click(Application.OpenForms.OfType(Of frmTestNeat1).Single().picStart)
+        Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmTestNeat2).Any()))
+        Dim f As frmTestNeat2 = Application.OpenForms.OfType(Of frmTestNeat2).Single()
+        Assert.True(WaitFor(Function() NeatReadingTests.Inputs(Of RadioButton)(f.Web1).Any()))
+        Click(NeatReadingTests.Inputs(Of RadioButton)(f.Web1)(1))
+        Assert.True(WaitFor(Function() pQuAn(2) <> ""))
+        Dim saved() As String = CType(pQuAn.Clone(), String())
+        Dispose()
+
+        Dim intro As frmTestNeatRe = NeatTests.LogIn(Of frmTestNeatRe)("홍길동", "N2026001", retest:=True)
+        Assert.Equal(2, pStepSe)
+        Assert.Equal(saved.Take(3), pQuAn.Take(3))
+        Assert.Equal("listening", pSectionKind)
+        Click(intro.picStart)
+        Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmExEnd).Any(), 60))
+        Assert.Equal(saved.Take(2), pQuAn.Take(2))
+        Assert.Equal("N2026001_4.mp3", pQuAn(3))
+    End Sub
+
+    <Fact>
+    Public Sub RetestWithNoSavedProgressSaysSoAndUnticksTheBox()
+        UseNewFolders()
+        Dim f As New frmLogin
+        f.Show()
+        f.txtUser.Text = "홍길동"
+        f.txtJumin1.Text = "N2026001"
+        f.chkReTest.Checked = True
+        Shown.Clear()
+        Click(f.picOK)
+        Assert.Equal("재시험에 필요한 이전 정보가 없습니다. 체크를 해제하고 시험을 처음부터 시작하십시오.", Shown.Last())
+        Assert.False(f.chkReTest.Checked)
+        Assert.False(Application.OpenForms.OfType(Of frmDown).Any())
+    End Sub
+End Class
