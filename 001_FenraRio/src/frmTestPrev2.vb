@@ -822,11 +822,6 @@ L0:
         timTimeA.Enabled = False
         timQuStart.Enabled = False
         timNext.Enabled = False
-        If vmStyle > 1 Then
-            vQuN = vQuN + vmStyle - 1
-            vQuNs = vQuNs + vmStyle - 1
-            pStepQu = pStepQu + vmStyle - 1
-        End If
         panMsg.Visible = False
         lblNextCount.Text = "0"
 
@@ -870,6 +865,12 @@ L0:
             vPrevBool = False
             timEnd.Enabled = True
         End If
+    End Sub
+
+    Private Sub timEnd_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timEnd.Tick
+        ' Disabled first so the timer cannot fire again while picNextEnd_Click runs.
+        timEnd.Enabled = False
+        picNextEnd_Click(sender, e)
     End Sub
 
     Private Sub picNextEnd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picNextEnd.Click

@@ -1089,6 +1089,76 @@ L0:
         End If
     End Sub
 
+    Private Sub timEnd_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timEnd.Tick
+        ' Disabled first so the timer cannot fire again while picNextEnd_Click runs.
+        Me.timEnd.Enabled = False
+        picNextEnd_Click(sender, e)
+    End Sub
+
+    Private Sub timPartTime_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles timPartTime.Tick
+        Try
+            vPartTicks -= 1
+            ' When the part time runs out, the part end is forced. Ticks are clamped at 0 so the
+            ' label never shows a negative time.
+            If vPartTicks <= 0 Then
+                vPartTicks = 0
+                vPartTime = 0
+                lblTimerA.Text = "00:00"
+                Me.timPartTime.Enabled = False
+                vQuN = vQuCount
+                picNext_Click(sender, Nothing)
+            ElseIf vPartTicks = 10 Then
+                lblTimerA.ForeColor = Color.Red
+            End If
+            lblTimerA.Text = Me.TimeConvert(vPartTicks)
+            Application.DoEvents()
+        Catch ex As Exception
+        End Try
+    End Sub
+
+    Private Sub picGoPrev_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picGoPrev.Click
+        ' Any error moves on to the next statement, so a failed save or stop does not block going
+        ' back. The current answer is saved before leaving it.
+        On Error Resume Next
+        If vNowPQ = 2 Then AnCheck()
+        Me.wmpExam.Ctlcontrols.stop()
+
+        ' There is nowhere to go back from the test screen, a part intro, or question 1.
+        If vNowPQ = 0 Or vNowPQ = 1 Or vQuN = 1 Then
+            MsgBox("더이상 이전으로 갈수 없습니다.", MsgBoxStyle.Exclamation, "확인")
+            Exit Sub
+        End If
+        ' Every question clock and timer is reset, so the earlier question starts with fresh timing.
+        vTicksB = 0
+        vQuTimeB = 0
+        vTicksA = 0
+        vQuTimeA = 0
+        timGap.Enabled = False
+        timTimeB.Enabled = False
+        timTimeA.Enabled = False
+        timQuStart.Enabled = False
+        timNext.Enabled = False
+        vNextCount = 4
+        Me.wmpQuView.Visible = False
+        panMsg.Visible = False
+        lblNextCount.Text = "0"
+        Application.DoEvents()
+
+        vmStyleOld = vmStyle
+        ' All three counters step back by two before ChangQu, and by two again when the target
+        ' lies inside a multi-question group.
+        vQuN -= 2
+        vQuNs -= 2
+        pStepQu -= 2
+        ChangQu()
+        If vmStyle2 > 1 Then
+            vQuN -= 2
+            vQuNs -= 2
+            pStepQu -= 2
+            ChangQu()
+        End If
+    End Sub
+
     Private Sub picNextEnd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picNextEnd.Click
         Me.panMessge.Visible = False
         If vPrevBool Then

@@ -14,7 +14,7 @@ Public Class frmTestPrevRe
         End If
     End Sub
 
-    Private Sub web1_Navigated(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserNavigatedEventArgs)
+    Private Sub web1_Navigated(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserNavigatedEventArgs) Handles Web1.Navigated
         If Not Web1.Document Is Nothing Then
             ScriptWindow = Web1.Document.Window
         End If

@@ -1,0 +1,29 @@
+Imports FenraRio
+
+Public Class PrevTests
+    Inherits FormTest
+
+    ''' <summary>Sits the ezt exam: a spoken answer in frmTestPrev2, then a radio in frmTestPrev3.</summary>
+    Friend Shared Sub SitExam()
+        Dim intro As frmTestPrev1 = NeatTests.LogIn(Of frmTestPrev1)("김영희", "G2026001")
+        Assert.Equal("speaking", pSectionKind)
+        Click(intro.picStart)
+        Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmTestPrev2).Any()))
+        Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmTestPrev1).Any(), 60))
+        Assert.Equal("reading", pSectionKind)
+        Click(Application.OpenForms.OfType(Of frmTestPrev1).Single().picStart)
+        Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmTestPrev3).Any()))
+        Dim f As frmTestPrev3 = Application.OpenForms.OfType(Of frmTestPrev3).Single()
+        Assert.True(WaitFor(Function() NeatReadingTests.Inputs(Of RadioButton)(f.Web1).Any()))
+        Click(NeatReadingTests.Inputs(Of RadioButton)(f.Web1)(0))
+        Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmExEnd).Any(), 60))
+    End Sub
+
+    <Fact>
+    Public Sub EztExamRunsThroughThePrevFormsToTheEnd()
+        SitExam()
+        Assert.Equal("G2026001_1.mp3", pQuAn(0))
+        Assert.True(New FileInfo(pExSaveOutput & "\G2026001_1.mp3").Length > 0)
+        Assert.Equal(Chr(15) & "1" & Chr(15) & Chr(16) & Chr(16), pQuAn(1))
+    End Sub
+End Class
