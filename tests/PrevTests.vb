@@ -3,14 +3,19 @@ Imports FenraRio
 Public Class PrevTests
     Inherits FormTest
 
-    ''' <summary>Sits the ezt exam: a spoken answer in frmTestPrev2, then a radio in frmTestPrev3.</summary>
-    Friend Shared Sub SitExam()
+    ''' <summary>Sits the ezt exam's speaking section in frmTestPrev2, up to the next intro.</summary>
+    Friend Shared Sub SitSpeaking()
         Dim intro As frmTestPrev1 = NeatTests.LogIn(Of frmTestPrev1)("김영희", "G2026001")
         Assert.Equal("speaking", pSectionKind)
         Click(intro.picStart)
         Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmTestPrev2).Any()))
         Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmTestPrev1).Any(), 60))
         Assert.Equal("reading", pSectionKind)
+    End Sub
+
+    ''' <summary>Then answers its reading section with a radio in frmTestPrev3.</summary>
+    Friend Shared Sub SitExam()
+        SitSpeaking()
         Click(Application.OpenForms.OfType(Of frmTestPrev1).Single().picStart)
         Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmTestPrev3).Any()))
         Dim f As frmTestPrev3 = Application.OpenForms.OfType(Of frmTestPrev3).Single()
@@ -24,6 +29,13 @@ Public Class PrevTests
         SitExam()
         Assert.Equal("G2026001_1.mp3", pQuAn(0))
         Assert.True(New FileInfo(pExSaveOutput & "\G2026001_1.mp3").Length > 0)
-        Assert.Equal(Chr(15) & "1" & Chr(15) & Chr(16) & Chr(16), pQuAn(1))
+        Assert.Equal(Chr(15) & "1" & Chr(15) & Chr(16) & Chr(16), pQuAn(3))
+    End Sub
+
+    <Fact>
+    Public Sub QuestionAfterAGroupIsAskedAndRecorded()
+        SitSpeaking()
+        Assert.Equal("G2026001_3.mp3", pQuAn(2))
+        Assert.True(File.Exists(pExSaveOutput & "\G2026001_3.mp3"))
     End Sub
 End Class
