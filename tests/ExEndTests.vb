@@ -19,11 +19,11 @@ Public Class ExEndTests
         Assert.Equal({"답안이 전송 되었습니다."}, Shown)
         Dim received As String = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "received", "N2026001")
         Assert.True(File.Exists(Path.Combine(received, "N2026001_101.nfo")))
-        Assert.True(File.Exists(Path.Combine(received, "N2026001_4.mp3")))
+        Assert.True(File.Exists(Path.Combine(received, "N2026001_7.mp3")))
         Assert.Contains("R1" & vbTab & "|1|||", printed.ToString())
         Assert.Contains("R2" & vbTab & "|||||go|the||", printed.ToString())
         Assert.Contains("L1" & vbTab & "|2|||", printed.ToString())
-        Assert.Contains("S1" & vbTab & "N2026001_4.mp3", printed.ToString())
+        Assert.Contains("S1" & vbTab & "N2026001_7.mp3", printed.ToString())
         Assert.False(Directory.Exists(pExSaveLocation))
 
         Dim again As New frmLogin

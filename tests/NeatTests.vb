@@ -57,6 +57,39 @@ Public Class NeatReadingTests
         Click(f.picGoNext)
         Assert.Equal(Chr(15) & "2" & Chr(15) & Chr(16) & Chr(16) & Chr(17) & Chr(18), pQuAn(0))
     End Sub
+
+    Friend Shared Function Shows(ByVal f As frmTestNeat3, ByVal text As String) As Boolean
+        Return f.Web1.Document.All.Cast(Of HtmlElement).Any(Function(e) e.InnerText.StartsWith(text))
+    End Function
+
+    <Fact>
+    Public Sub TwoSavedWordsComeBackEachInItsOwnBox()
+        Dim f As frmTestNeat3 = StartReading()
+        Click(f.picGoNext)
+        Inputs(Of TextBox)(f.Web1)(0).Text = "go"
+        Inputs(Of TextBox)(f.Web1)(1).Text = "the"
+        Click(f.picGoPrev)
+        Click(f.picGoNext)
+        Assert.Equal({"go", "the"}, Inputs(Of TextBox)(f.Web1).Select(Function(t) t.Text))
+        Click(f.picGoPrev)
+        Assert.Equal(Chr(15) & Chr(15) & Chr(16) & Chr(16) & Chr(17) & "go" & Chr(17) & "the" & Chr(17) & Chr(18), pQuAn(1))
+    End Sub
+
+    <Fact>
+    Public Sub NextFromTheLastQuestionOfAGroupGoesOnToTheQuestionAfterIt()
+        Dim f As frmTestNeat3 = StartReading()
+        Click(f.picGoNext)
+        Click(f.picGoNext)
+        Click(f.picGoNext)
+        Assert.True(Shows(f, "3-4."))
+        Click(f.picGoNext)
+        Assert.True(Shows(f, "5."))
+        Click(f.picGoPrev)
+        Assert.True(Shows(f, "3-4."))
+        Click(f.picGoNext)
+        Assert.True(Shows(f, "5."))
+        Assert.False(f.panMessge.Visible)
+    End Sub
 End Class
 
 Public Class NeatSectionTests
@@ -101,8 +134,8 @@ Public Class NeatSectionTests
     <Fact>
     Public Sub ListeningAndSpeakingSectionRecordsAndRunsToTheEnd()
         SitExam()
-        Assert.Equal(Chr(15) & "2" & Chr(15) & Chr(16) & Chr(16), pQuAn(2))
-        Assert.Equal("N2026001_4.mp3", pQuAn(3))
-        Assert.True(New FileInfo(pExSaveOutput & "\N2026001_4.mp3").Length > 0)
+        Assert.Equal(Chr(15) & "2" & Chr(15) & Chr(16) & Chr(16), pQuAn(5))
+        Assert.Equal("N2026001_7.mp3", pQuAn(6))
+        Assert.True(New FileInfo(pExSaveOutput & "\N2026001_7.mp3").Length > 0)
     End Sub
 End Class

@@ -12,18 +12,18 @@ Public Class ResumeTests
         Dim f As frmTestNeat2 = Application.OpenForms.OfType(Of frmTestNeat2).Single()
         Assert.True(WaitFor(Function() NeatReadingTests.Inputs(Of RadioButton)(f.Web1).Any()))
         Click(NeatReadingTests.Inputs(Of RadioButton)(f.Web1)(1))
-        Assert.True(WaitFor(Function() pQuAn(2) <> ""))
+        Assert.True(WaitFor(Function() pQuAn(5) <> ""))
         Dim saved() As String = CType(pQuAn.Clone(), String())
         Dispose()
 
         Dim intro As frmTestNeatRe = NeatTests.LogIn(Of frmTestNeatRe)("홍길동", "N2026001", retest:=True)
         Assert.Equal(2, pStepSe)
-        Assert.Equal(saved.Take(3), pQuAn.Take(3))
+        Assert.Equal(saved.Take(6), pQuAn.Take(6))
         Assert.Equal("listening", pSectionKind)
         Click(intro.picStart)
         Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmExEnd).Any(), 60))
-        Assert.Equal(saved.Take(2), pQuAn.Take(2))
-        Assert.Equal("N2026001_4.mp3", pQuAn(3))
+        Assert.Equal(saved.Take(5), pQuAn.Take(5))
+        Assert.Equal("N2026001_7.mp3", pQuAn(6))
     End Sub
 
     <Fact>
