@@ -39,3 +39,24 @@ Public Class PrevTests
         Assert.True(File.Exists(pExSaveOutput & "\G2026001_3.mp3"))
     End Sub
 End Class
+
+Public Class PrevResumeTests
+    Inherits FormTest
+
+    <Fact>
+    Public Sub EztExamClosedInTheMiddleResumesThroughFrmTestPrevRe()
+        Dim intro As frmTestPrev1 = NeatTests.LogIn(Of frmTestPrev1)("김영희", "G2026001")
+        Click(intro.picStart)
+        Assert.True(WaitFor(Function() File.Exists(pExSaveOutput & "\G2026001_111.nfo"), 30))
+        Dispose()
+
+        Dim again As frmTestPrevRe = NeatTests.LogIn(Of frmTestPrevRe)("김영희", "G2026001", retest:=True)
+        Assert.Equal("G2026001_1.mp3", pQuAn(0))
+        Assert.Equal("speaking", pSectionKind)
+        Click(again.picStart)
+        Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmTestPrev1).Any(), 60))
+        Assert.Equal("reading", pSectionKind)
+        Assert.Equal("G2026001_1.mp3", pQuAn(0))
+        Assert.True(WaitFor(Function() File.Exists(pExSaveOutput & "\G2026001_3.mp3")))
+    End Sub
+End Class
