@@ -66,6 +66,18 @@ Public Class LoginServerTests
     End Sub
 
     <Fact>
+    Public Sub FailedDownloadSaysSoAndBringsTheLoginScreenBack()
+        UseNewFolders()
+        pWebDir = "down/"
+        pWebFile = "none_1.zip"
+        Shown.Clear()
+        Call New frmDown().Show()
+        Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmLogin).Any()))
+        Assert.StartsWith("시험 문제를 받지 못하였습니다.", Shown.Single())
+        Assert.False(Application.OpenForms.OfType(Of frmDown).Any())
+    End Sub
+
+    <Fact>
     Public Sub ExamineeWhoSentIsRefused()
         Dim f As frmLogin = Login("이철수", "N2026002")
         Assert.Equal({"로그인이 거부 되었습니다. 이미 응시하였거나 유효기간이 지났습니다."}, Shown)

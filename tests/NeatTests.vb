@@ -118,8 +118,8 @@ Public Class NeatSectionTests
         Assert.True(File.Exists(pExSaveOutput & "\N2026001_101.nfo"))
     End Sub
 
-    ''' <summary>Sits the NORBEVO exam from login to frmExEnd.</summary>
-    Friend Shared Function SitExam() As frmTestNeat2
+    ''' <summary>Sits the reading section, then answers the listening question with its second radio.</summary>
+    Friend Shared Sub SitListening()
         SitReading()
         Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmTestNeat1).Any()))
         Click(Application.OpenForms.OfType(Of frmTestNeat1).Single().picStart)
@@ -127,9 +127,13 @@ Public Class NeatSectionTests
         Dim f As frmTestNeat2 = Application.OpenForms.OfType(Of frmTestNeat2).Single()
         Assert.True(WaitFor(Function() NeatReadingTests.Inputs(Of RadioButton)(f.Web1).Any()))
         Click(NeatReadingTests.Inputs(Of RadioButton)(f.Web1)(1))
+    End Sub
+
+    ''' <summary>Sits the NORBEVO exam from login to frmExEnd.</summary>
+    Friend Shared Sub SitExam()
+        SitListening()
         Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmExEnd).Any(), 60))
-        Return f
-    End Function
+    End Sub
 
     <Fact>
     Public Sub ListeningAndSpeakingSectionRecordsAndRunsToTheEnd()

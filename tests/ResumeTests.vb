@@ -5,13 +5,7 @@ Public Class ResumeTests
 
     <Fact>
     Public Sub ExamClosedInItsSecondSectionResumesThereWithTheFirstSectionsAnswers()
-        NeatSectionTests.SitReading()
-        Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmTestNeat1).Any()))
-        Click(Application.OpenForms.OfType(Of frmTestNeat1).Single().picStart)
-        Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmTestNeat2).Any()))
-        Dim f As frmTestNeat2 = Application.OpenForms.OfType(Of frmTestNeat2).Single()
-        Assert.True(WaitFor(Function() NeatReadingTests.Inputs(Of RadioButton)(f.Web1).Any()))
-        Click(NeatReadingTests.Inputs(Of RadioButton)(f.Web1)(1))
+        NeatSectionTests.SitListening()
         Assert.True(WaitFor(Function() pQuAn(5) <> ""))
         Dim saved() As String = CType(pQuAn.Clone(), String())
         Dispose()
