@@ -93,19 +93,23 @@ Namespace Mono.WebKit
             Show()
         End Sub
 
-        ''' <summary>Keeps each add_ handler under its event's name.</summary>
         Private Sub Raise(ByVal name As String, ByVal e As EventArgs)
             If handlers.ContainsKey(name) Then handlers(name).DynamicInvoke(Proxy, e)
         End Sub
 
+        ''' <summary>Keeps each add_ handler under its event's name.</summary>
+        Private Sub Keep(ByVal name As String, ByVal h As [Delegate])
+            handlers(name) = [Delegate].Combine(If(handlers.ContainsKey(name), handlers(name), Nothing), h)
+        End Sub
+
         Public Sub add_LoadStarted(ByVal h As [Delegate])
-            handlers("LoadStarted") = [Delegate].Combine(If(handlers.ContainsKey("LoadStarted"), handlers("LoadStarted"), Nothing), h)
+            Keep("LoadStarted", h)
         End Sub
         Public Sub add_LoadCommited(ByVal h As [Delegate])
-            handlers("LoadCommited") = [Delegate].Combine(If(handlers.ContainsKey("LoadCommited"), handlers("LoadCommited"), Nothing), h)
+            Keep("LoadCommited", h)
         End Sub
         Public Sub add_LoadFinished(ByVal h As [Delegate])
-            handlers("LoadFinished") = [Delegate].Combine(If(handlers.ContainsKey("LoadFinished"), handlers("LoadFinished"), Nothing), h)
+            Keep("LoadFinished", h)
         End Sub
 
         ''' <summary>The page, plainly: its text as labels and each input as a control bound to it.</summary>
@@ -201,7 +205,7 @@ Namespace Mono.WebKit
             Else
                 ' Checking a radio unchecks the others of its name.
                 If GetAttribute("type") = "radio" Then
-                    For Each r As Element In page_Root().Nodes().OfType(Of Element).Where(Function(x) x.GetAttribute("type") = "radio" And x.GetAttribute("name") = GetAttribute("name"))
+                    For Each r As Element In Root().Nodes().OfType(Of Element).Where(Function(x) x.GetAttribute("type") = "radio" And x.GetAttribute("name") = GetAttribute("name"))
                         r.SetAttribute("checked", "False")
                     Next
                 End If
@@ -212,8 +216,8 @@ Namespace Mono.WebKit
             If TypeOf view Is TextBox And LCase(name) = "value" Then view.Text = value
         End Sub
 
-        Private Function page_Root() As Element
-            Return If(parent Is Nothing, Me, parent.page_Root())
+        Private Function Root() As Element
+            Return If(parent Is Nothing, Me, parent.Root())
         End Function
 
         Public Property InnerText As String
