@@ -1144,7 +1144,6 @@ L0:
         lblNextCount.Text = "0"
         Application.DoEvents()
 
-        vmStyleOld = vmStyle
         ' All three counters step back by two before ChangQu, and by two again when the target
         ' lies inside a multi-question group.
         vQuN -= 2
