@@ -54,7 +54,6 @@ Public Module Server
         FenraRio.pExSaveLocation = Path.Combine(root, "tester")
         FenraRio.pExSaveOutput = Path.Combine(root, "output")
         FenraRio.pExProgram = Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "program")
-        Directory.CreateDirectory(FenraRio.pExSaveOutput)
     End Sub
 End Module
 

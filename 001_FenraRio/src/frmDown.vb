@@ -17,6 +17,7 @@ Public Class frmDown
         lblDown.Text = "시험 문제를 받고 있습니다. 잠시 기다려 주십시오."
         Controls.Add(lblDown)
         Directory.CreateDirectory(pExSaveLocation)
+        Directory.CreateDirectory(pExSaveOutput)
         Down.DownloadFileAsync(New Uri(phttpAdd & pWebDir & pWebFile), pExSaveLocation & "\" & pWebFile)
     End Sub
 
