@@ -47,7 +47,7 @@ Public Module Server
         Return "http://127.0.0.1:8124/"
     End Function
 
-    ''' <summary>Points the client at the server and at new, empty tester and output folders.</summary>
+    ''' <summary>Points the client at the server and at tester and output folders that don't exist yet: the program makes them.</summary>
     Public Sub UseNewFolders()
         FenraRio.phttpAdd = Address
         Dim root As String = Path.Combine(Path.GetTempPath(), "fenrario-" & Guid.NewGuid().ToString("N"))
