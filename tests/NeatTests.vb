@@ -23,6 +23,17 @@ Public Class NeatTests
         Return Application.OpenForms.OfType(Of T).Single()
     End Function
 
+    ''' <summary>Logs in an examinee of the kind to the test exam data/exams/parts.xml and starts its
+    ''' section of 14 parts in T, up to its first part.</summary>
+    Friend Shared Function StartFourteenParts(Of T As Form)(ByVal kind As String, ByVal examid As String) As T
+        ExamServer.Examinees.Add(<Examinee><Name>parts</Name><ExamNo><%= examid %></ExamNo><Kind><%= kind %></Kind><Level>LEVEL1</Level><Exam>parts</Exam><Pack>3</Pack><Sent>False</Sent></Examinee>)
+        Click(LogIn(Of frmTestNeat1)("parts", examid).picStart)
+        Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of T).Any()))
+        Dim f As T = Application.OpenForms.OfType(Of T).Single()
+        Assert.True(WaitFor(Function() f.Controls.Find("btnPart1", True)(0).ForeColor = Drawing.Color.White, 5))
+        Return f
+    End Function
+
     <Fact>
     Public Sub IntroShowsTheSectionTextOfTheDownloadedPackage()
         Dim f As frmTestNeat1 = LogIn(Of frmTestNeat1)("홍길동", "N2026001")
@@ -90,6 +101,26 @@ Public Class NeatReadingTests
         Assert.True(Shows(f, "5."))
         Assert.False(f.panMessge.Visible)
     End Sub
+
+    <Fact>
+    Public Sub NextFromTheSecondQuestionOfAGroupMarksTheWholeGroupAnswered()
+        Dim f As frmTestNeat3 = StartReading()
+        Click(f.picGoNext)
+        Click(f.picGoNext)
+        Click(f.btnQu2)
+        Click(Inputs(Of RadioButton)(f.Web1)(0))
+        Click(f.picGoNext)
+        Assert.True(Shows(f, "5."))
+        Assert.Equal(Drawing.Color.White, f.btnQu1.ForeColor)
+    End Sub
+
+    <Fact>
+    Public Sub SectionWhoseTimeRunsOutUnansweredClosesToTheNextIntro()
+        Dim f As frmTestNeat3 = StartReading()
+        f.GetType().GetField("vTicksA", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(f, 1)
+        Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmTestNeat1).Any()))
+        Assert.Equal("listening", pSectionKind)
+    End Sub
 End Class
 
 Public Class NeatSectionTests
@@ -132,6 +163,9 @@ Public Class NeatSectionTests
     ''' <summary>Sits the NORBEVO exam from login to frmExEnd.</summary>
     Friend Shared Sub SitExam()
         SitListening()
+        Dim f As frmTestNeat2 = Application.OpenForms.OfType(Of frmTestNeat2).Single()
+        ' The section's second clip plays after its last part.
+        Assert.True(WaitFor(Function() f.wmpExam.URL = pExSaveLocation & "\temp\intro.wav", 60))
         Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmExEnd).Any(), 60))
     End Sub
 
@@ -141,5 +175,10 @@ Public Class NeatSectionTests
         Assert.Equal(Chr(15) & "2" & Chr(15) & Chr(16) & Chr(16), pQuAn(5))
         Assert.Equal("N2026001_7.mp3", pQuAn(6))
         Assert.True(New FileInfo(pExSaveOutput & "\N2026001_7.mp3").Length > 0)
+    End Sub
+
+    <Fact>
+    Public Sub ListeningSectionOfFourteenPartsStartsAtItsFirstPart()
+        Assert.True(NeatTests.StartFourteenParts(Of frmTestNeat2)("NORBEVO", "N2026101").btnPart13.Visible)
     End Sub
 End Class

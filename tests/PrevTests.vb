@@ -9,6 +9,9 @@ Public Class PrevTests
         Assert.Equal("speaking", pSectionKind)
         Click(intro.picStart)
         Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmTestPrev2).Any()))
+        Dim f As frmTestPrev2 = Application.OpenForms.OfType(Of frmTestPrev2).Single()
+        ' The section's second clip plays after its last part.
+        Assert.True(WaitFor(Function() f.wmpExam.URL = pExSaveLocation & "\temp\intro.wav", 60))
         Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmTestPrev1).Any(), 60))
         Assert.Equal("reading", pSectionKind)
     End Sub
@@ -21,6 +24,7 @@ Public Class PrevTests
         Dim f As frmTestPrev3 = Application.OpenForms.OfType(Of frmTestPrev3).Single()
         Assert.True(WaitFor(Function() NeatReadingTests.Inputs(Of RadioButton)(f.Web1).Any()))
         Click(NeatReadingTests.Inputs(Of RadioButton)(f.Web1)(0))
+        Assert.True(WaitFor(Function() f.wmpExam.URL = pExSaveLocation & "\temp\intro.wav", 60))
         Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmExEnd).Any(), 60))
     End Sub
 
@@ -37,6 +41,11 @@ Public Class PrevTests
         SitSpeaking()
         Assert.Equal("G2026001_3.mp3", pQuAn(2))
         Assert.True(File.Exists(pExSaveOutput & "\G2026001_3.mp3"))
+    End Sub
+
+    <Fact>
+    Public Sub ListeningSectionOfFourteenPartsStartsAtItsFirstPart()
+        Assert.True(NeatTests.StartFourteenParts(Of frmTestPrev3)("eztG", "G2026101").btnPart11.Visible)
     End Sub
 End Class
 

@@ -89,7 +89,7 @@ Public Class clsWebTag
         Dim rVal As String
         rVal = "<style>" & vbCrLf
         ' The rule applies to every element listed before the brace.
-        rVal = rVal & "body, table, tr, td, input, div, span, form, textarea, select, center, option, " & vbCrLf
+        rVal = rVal & "body, table, tr, td, input, div, span, form, textarea, select, center, option " & vbCrLf
         rVal = rVal & "{font-family:Arial;}" & vbCrLf
         rVal = rVal & "</style>" & vbCrLf
         Return rVal
@@ -109,7 +109,7 @@ Public Class clsWebTag
         rVal = rVal & "a.tip:visited {FONT-SIZE: 8pt; COLOR: #f26521; LETTER-SPACING: -1px; TEXT-DECORATION: underline}" & vbCrLf
         rVal = rVal & "a.tip:active {FONT-SIZE: 8pt; COLOR: #f26521; LETTER-SPACING: -1px; TEXT-DECORATION: underline}" & vbCrLf
         rVal = rVal & "a.tip:hover {FONT-SIZE: 8pt; COLOR: #f26521; LETTER-SPACING: -1px; TEXT-DECORATION: underline}" & vbCrLf
-        rVal = rVal & "body, table, tr, td, input, div, span, form, textarea, select, center, option, " & vbCrLf
+        rVal = rVal & "body, table, tr, td, input, div, span, form, textarea, select, center, option " & vbCrLf
         rVal = rVal & "{font-family:Arial;}" & vbCrLf
         rVal = rVal & ".top_01			{font-family:tahoma;font-size:7pt;color:#555555}" & vbCrLf
         rVal = rVal & ".head_01 		{font-family:verdana;font-size:8pt;color:#555555}" & vbCrLf

@@ -241,6 +241,7 @@ EndOK: MsgBox("에러가 발생하여 로그인 하지 못하였습니다. ", Ms
                             Else
 
                                 pReTest = False
+                                pUseFileName = ""
 
                             End If
 
@@ -389,6 +390,11 @@ EndLogin:
 
         Exit Function
 EndOpen:
+        If vreader IsNot Nothing Then vreader.Close()
+        If reader1 IsNot Nothing Then
+            reader1.Close()
+            File.Delete(pExSaveOutput & "\" & vFilename)
+        End If
         PrevXmlOpen = False
 
     End Function

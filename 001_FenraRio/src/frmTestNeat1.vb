@@ -137,9 +137,11 @@ Public Class frmTestNeat1
                 End If
             End If
         Next
+        zip.Close()
 
         Return True
 L0:
+        If zip IsNot Nothing Then zip.Close()
         Return False
     End Function
     Private Function PrevXmlOpen() As Boolean
@@ -296,6 +298,11 @@ L0:
         cSecure = Nothing
         Return True
 L0:
+        If tr IsNot Nothing Then tr.Close()
+        If xmlReader IsNot Nothing Then
+            xmlReader.Close()
+            File.Delete(pExSaveLocation & "\temp\" & vExXmlName)
+        End If
         Return False
     End Function
     Private Function Section2Start() As Boolean

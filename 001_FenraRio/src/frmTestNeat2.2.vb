@@ -91,7 +91,7 @@ Partial Public Class frmTestNeat2
             ReDim vPartCounts(0 To vPartCount - 1)
 
             For i = 0 To vPartCount - 1
-                If i > 17 Then
+                If i > 12 Then
                     Exit For
                 End If
                 If pReTest = True And i < pStepPaN Then
@@ -196,11 +196,11 @@ Partial Public Class frmTestNeat2
         pStepPa = pStepPa + 1
         vPaN = vPaN + 1
         ' There are only 13 part buttons. Past the last part the section ends, but first the
-        ' section media is played if the list holds more than one entry.
+        ' section media is played if the list holds an entry.
         If vPaN > vPartCount Or vPaN > 13 Or vPaN < 1 Then
-            If vListSect.Items.Count > 1 Then
+            If vListSect.Items.Count > 0 Then
                 vNowPQ = 3
-                wmpExam.URL = pExSaveLocation & "\temp\" & vListSect.Items(0)
+                wmpExam.URL = vListSect.Items(0)
                 wmpExam.Ctlcontrols.play()
             Else
                 SectEnd()

@@ -31,6 +31,7 @@ Partial Public Class frmTestNeat2
             ' With more than one part media item, the item at vPartPlayN plays before leaving the
             ' part. Otherwise the part ends at once.
             If vListPart.Items.Count > 1 Then
+                vNowPQ = 1
                 wmpExam.URL = vListPart.Items(vPartPlayN)
                 wmpExam.Ctlcontrols.play()
             Else
@@ -178,7 +179,7 @@ Partial Public Class frmTestNeat2
             Next
             ' Only the first two comma entries go to wmpExam. The third, when non-empty, is loaded
             ' into wmpQuView and played after the wait.
-            If arrMovie(2) <> "" Then
+            If arrMovie.Length > 2 AndAlso arrMovie(2) <> "" Then
                 wmpQuView.currentPlaylist.clear()
                 Dim wPlay As WMPLib.IWMPPlaylist = wmpQuView.newPlaylist("QuSubs", "")
                 wPlay.appendItem(wmpQuView.newMedia(pExSaveLocation + "\temp\" + arrMovie(2)))
@@ -714,7 +715,7 @@ L0:
             Dim maxFileLength As Long = vRecwaveIn.WaveFormat.AverageBytesPerSecond * 600
             Dim toWrite As Integer = CInt(Math.Min(maxFileLength - vWriter.Length, bytesRecorded))
             If toWrite > 0 Then
-                vWriter.WriteData(buffer, 0, bytesRecorded)
+                vWriter.WriteData(buffer, 0, toWrite)
             Else
                 vRecwaveIn.StopRecording()
             End If

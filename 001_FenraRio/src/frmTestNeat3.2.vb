@@ -112,7 +112,7 @@ Partial Public Class frmTestNeat3
         dgViewPa.RowFilter = ""
         vExamCount = 0
         For vi = 0 To vPartCount - 1
-            If vi > 17 Then
+            If vi > 12 Then
 
 
                 Exit For

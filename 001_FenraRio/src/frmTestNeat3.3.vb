@@ -75,16 +75,16 @@ Partial Public Class frmTestNeat3
                             'Qu Pan: End
                             If vQuN >= 1 Then
                                 If vAnsCheckBool = False Then
-                                    ' Colours vmStyle buttons starting at the current question,
-                                    ' the same count as the rows AnsCheck wrote.
+                                    ' Colours vmStyle buttons starting at the group's first
+                                    ' question, the same rows AnsCheck wrote.
                                     For Ci = 0 To vmStyle - 1
-                                        btnQu(vQuN + Ci - 1).BackgroundImage = picQuOff.Image
-                                        btnQu(vQuN + Ci - 1).ForeColor = Color.Black
+                                        btnQu(vQuN - vmStyle2 + Ci).BackgroundImage = picQuOff.Image
+                                        btnQu(vQuN - vmStyle2 + Ci).ForeColor = Color.Black
                                     Next
                                 Else
                                     For Ci = 0 To vmStyle - 1
-                                        btnQu(vQuN + Ci - 1).BackgroundImage = picQuOn.Image
-                                        btnQu(vQuN + Ci - 1).ForeColor = Color.White
+                                        btnQu(vQuN - vmStyle2 + Ci).BackgroundImage = picQuOn.Image
+                                        btnQu(vQuN - vmStyle2 + Ci).ForeColor = Color.White
                                     Next
                                 End If
                             End If
@@ -292,12 +292,14 @@ Partial Public Class frmTestNeat3
 
         '미답안 체크
         Dim vAn As String = AllAnsCheckMsg()
-        ' If any question is unanswered, vPrevTarget 3 matches no branch in picNextMsg_Click. The
-        ' timed close then only hides the warning, and the candidate stays on this section.
-        If vAn <> "" Then
+        ' While time is left, a warning sets vPrevTarget 3, which matches no branch in
+        ' picNextMsg_Click. The timed close then only hides the warning, and the candidate stays on
+        ' this section with the exam timer running again. When the time is up, the section closes.
+        If vAn <> "" And vTicksA > 0 Then
             lblMessege.Text = vAn
             vPrevTarget = 3
             panMessge.Visible = True
+            timTimeA.Enabled = True
             timEnd.Enabled = True
             Exit Sub
         End If
@@ -320,9 +322,9 @@ Partial Public Class frmTestNeat3
         End If
         ' When a closing clip is queued, the message appears only after the clip ends, through the
         ' PlayStateChange handler. vNowPQ 3 keeps navigation away from the question states.
-        If vListSect.Items.Count > 1 Then
+        If vListSect.Items.Count > 0 Then
             vNowPQ = 3
-            wmpExam.URL = pExSaveLocation & "\temp\" & vListSect.Items(0)
+            wmpExam.URL = vListSect.Items(0)
             wmpExam.Ctlcontrols.play()
         Else
             panMessge.Visible = True

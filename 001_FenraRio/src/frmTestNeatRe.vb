@@ -143,9 +143,11 @@ Public Class frmTestNeatRe
                 End If
             End If
         Next
+        zipMaker.Close()
 
         Return True
 Err_1:
+        If zipMaker IsNot Nothing Then zipMaker.Close()
         Return False
     End Function
 
@@ -309,6 +311,11 @@ Err_1:
 
         Return True
 Err_1:
+        If tReader IsNot Nothing Then tReader.Close()
+        If objReader IsNot Nothing Then
+            objReader.Close()
+            System.IO.File.Delete(pExSaveLocation & "\temp\" & vExXmlName)
+        End If
         Return False
     End Function
 

@@ -166,7 +166,7 @@ Public Class frmTestPrev2
             ReDim vPartCounts(vPartCount - 1)
 
             For X = 0 To vPartCount - 1
-                If X > 11 Then
+                If X > 10 Then
                     Exit For
                 End If
                 If pReTest = True And X < pStepPaN Then
@@ -255,9 +255,9 @@ Public Class frmTestPrev2
         ' There are only 11 part buttons, so anything past part 11, or past the section's part
         ' count, ends the section.
         If vPaN > vPartCount Or vPaN > 11 Or vPaN < 1 Then
-            If vListSect.Items.Count > 1 Then
+            If vListSect.Items.Count > 0 Then
                 vNowPQ = 3
-                wmpExam.URL = pExSaveLocation & "\temp\" & vListSect.Items(0)
+                wmpExam.URL = vListSect.Items(0)
                 wmpExam.Ctlcontrols.play()
             Else
                 SectEnd()
@@ -433,6 +433,7 @@ Public Class frmTestPrev2
             vQuN = 0
 
             If vListPart.Items.Count > 1 Then
+                vNowPQ = 1
                 wmpExam.URL = vListPart.Items(vPartPlayN)
                 wmpExam.Ctlcontrols.play()
             Else
@@ -540,7 +541,7 @@ Public Class frmTestPrev2
                     End If
                 End If
             Next
-            If vExamMovie(2) <> "" Then
+            If vExamMovie.Length > 2 AndAlso vExamMovie(2) <> "" Then
                 wmpQuView.currentPlaylist.clear()
                 vArray = wmpQuView.newPlaylist("QuSubs", "")
                 vArray.appendItem(wmpQuView.newMedia(pExSaveLocation & "\temp\" & vExamMovie(2)))
@@ -679,15 +680,18 @@ L0:
         PreviewFrame.Visible = True
         Dim vRate As Integer = pSampleRate
         Dim vChannel As Integer = pChannels
-        vRecwaveIn = New WaveIn()
-        vRecwaveIn.WaveFormat = New NAudio.Wave.WaveFormat(vRate, vChannel)
-        vWriter = New WaveFileWriter(pExSaveOutput & "\" & vQuAn, vRecwaveIn.WaveFormat)
-        AddHandler vRecwaveIn.DataAvailable, New EventHandler(Of WaveInEventArgs)(AddressOf waveIn_DataAvailable)
-        AddHandler vRecwaveIn.RecordingStopped, New EventHandler(Of StoppedEventArgs)(AddressOf waveIn_FinishedRecording)
-        vRecwaveIn.StartRecording()
-        vRecBool = True
+        ' Only a speaking question is recorded, as picNext_Click stops the recorder only for one.
+        If InStr(vExamStyle, "speak") > 0 Then
+            vRecwaveIn = New WaveIn()
+            vRecwaveIn.WaveFormat = New NAudio.Wave.WaveFormat(vRate, vChannel)
+            vWriter = New WaveFileWriter(pExSaveOutput & "\" & vQuAn, vRecwaveIn.WaveFormat)
+            AddHandler vRecwaveIn.DataAvailable, New EventHandler(Of WaveInEventArgs)(AddressOf waveIn_DataAvailable)
+            AddHandler vRecwaveIn.RecordingStopped, New EventHandler(Of StoppedEventArgs)(AddressOf waveIn_FinishedRecording)
+            vRecwaveIn.StartRecording()
+            vRecBool = True
 
-        timVoice.Enabled = True
+            timVoice.Enabled = True
+        End If
         ' Audio.Play returns at once, so the cue sound overlaps the start of the recording. timGap
         ' then holds back the answer countdown for 2 seconds.
         My.Computer.Audio.Play(pExProgram & "\" & pSoundFile)
@@ -1130,7 +1134,7 @@ L0:
             Dim maxFileLength As Long = Me.vRecwaveIn.WaveFormat.AverageBytesPerSecond * 600
             Dim toWrite As Integer = CInt(Math.Min(maxFileLength - Me.vWriter.Length, bytesRecorded))
             If toWrite > 0 Then
-                Me.vWriter.WriteData(buffer, 0, bytesRecorded)
+                Me.vWriter.WriteData(buffer, 0, toWrite)
             Else
                 vRecwaveIn.StopRecording()
             End If

@@ -145,7 +145,7 @@ Public Class frmTestPrev3
         ReDim vPartCounts(vPartCount - 1)
 
         For i As Integer = 0 To vPartCount - 1
-            If i > 11 Then Exit For
+            If i > 10 Then Exit For
 
             If pReTest = True And i < pStepPaN Then
                 btnPart(i).BackgroundImage = Me.picPartOn.Image
@@ -247,7 +247,7 @@ L0:
         vPaN += 1
 
         If vPaN > vPartCount Or vPaN > 11 Or vPaN < 1 Then
-            If vListSect.Items.Count > 1 Then
+            If vListSect.Items.Count > 0 Then
                 vNowPQ = 3
                 Select Case LCase(Microsoft.VisualBasic.Right(vListSect.Items(0).ToString, 3))
                     Case "mp3", "wma", "wav"
@@ -255,7 +255,7 @@ L0:
                     Case Else
                         Me.wmpExam.Visible = True
                 End Select
-                Me.wmpExam.URL = pExSaveLocation & "\temp\" & vListSect.Items(0)
+                Me.wmpExam.URL = vListSect.Items(0)
                 Me.wmpExam.Ctlcontrols.play()
             Else
                 Call SectEnd()
@@ -475,6 +475,7 @@ L0:
             vQuN = 0
 
             If vListPart.Items.Count > 1 Then
+                vNowPQ = 1
                 Select Case LCase(Microsoft.VisualBasic.Right(Me.vListPart.Items(vPartPlayN).ToString, 3))
                     Case "mp3", "wma", "wav"
                         Me.wmpExam.Visible = False
@@ -603,7 +604,7 @@ L0:
                 End If
             Next
 
-            If vVoices(2) <> "" Then
+            If vVoices.Length > 2 AndAlso vVoices(2) <> "" Then
                 Me.wmpQuView.currentPlaylist.clear()
                 Dim NewPlaylist As WMPLib.IWMPPlaylist = Me.wmpQuView.newPlaylist("QuSubs", "")
                 NewPlaylist.appendItem(wmpQuView.newMedia(pExSaveLocation & "\temp\" & vVoices(2)))

@@ -115,10 +115,12 @@ Public Class frmTestPrevRe
                 End If
             End If
         Next zEntries
+        zfile.Close()
 
         Return True
 
 Err_PrevZipOpen:
+        If zfile IsNot Nothing Then zfile.Close()
         Return False
     End Function
     Private Function PrevXmlOpen() As Boolean
@@ -261,6 +263,11 @@ Err_PrevZipOpen:
 
         Return True
 Err_PrevXmlOpen:
+        If TextReader IsNot Nothing Then TextReader.Close()
+        If xmlRead IsNot Nothing Then
+            xmlRead.Close()
+            System.IO.File.Delete(pExSaveLocation & "\temp\" & vExXmlName)
+        End If
         Return False
     End Function
     Private Sub picStart_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles picStart.Click

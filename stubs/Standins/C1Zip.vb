@@ -12,6 +12,10 @@ Namespace C1.C1Zip
             Entries = New C1ZipEntryCollection(zip)
         End Sub
 
+        Public Sub Close()
+            If zip IsNot Nothing Then zip.Close()
+        End Sub
+
         Public WriteOnly Property Password As String
             Set(ByVal value As String)
                 zip.Password = value

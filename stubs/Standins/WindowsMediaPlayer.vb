@@ -1,6 +1,7 @@
 ' Plain stand-in for the Windows Media Player ActiveX control (AxWMPLib, WMPLib), which can't run
 ' here: play() raises playing (3), then after the media's length (a WAV's length, about one second
-' for a file it can't read) media ended (8) and stopped (1), on the form's thread.
+' for a file it can't read) media ended (8) and stopped (1), on the form's thread. With no media
+' (an empty playlist), play() does nothing.
 Imports System.ComponentModel
 Imports NAudio.Wave
 
@@ -59,7 +60,7 @@ Namespace AxWMPLib
             End Get
             Set(ByVal value As WMPLib.IWMPPlaylist)
                 pl = value
-                If value.count > 0 Then URL = value.Item(0).sourceURL
+                URL = If(value.count > 0, value.Item(0).sourceURL, "")
             End Set
         End Property
 
@@ -90,6 +91,7 @@ Namespace AxWMPLib
 
             Public Sub play()
                 Dim ms As Integer = 1000
+                If String.IsNullOrEmpty(player.URL) Then Exit Sub
                 Try
                     Using r As New WaveFileReader(player.URL)
                         ms = Math.Max(1, CInt(r.TotalTime.TotalMilliseconds))
