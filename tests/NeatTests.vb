@@ -77,6 +77,7 @@ Public Class NeatReadingTests
     Public Sub TwoSavedWordsComeBackEachInItsOwnBox()
         Dim f As frmTestNeat3 = StartReading()
         Click(f.picGoNext)
+        Assert.True(WaitFor(Function() Inputs(Of TextBox)(f.Web1).Count = 2))
         Inputs(Of TextBox)(f.Web1)(0).Text = "go"
         Inputs(Of TextBox)(f.Web1)(1).Text = "the"
         Click(f.picGoPrev)
