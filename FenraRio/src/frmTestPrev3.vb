@@ -641,8 +641,8 @@ L0:
     ''' page must list them in the same order as when it was answered.
     ''' </summary>
     Private Sub QuAnsShow()
-        Dim vQuAnStr, vAnStr, vAnCheck, vAnInputX, vAnTextareaX As String
-        Dim vAnRadio, vAnCheckbox, vAnRadios, vAnCheckboxs, vAnInputs, vAnTextareas As String
+        Dim vQuAnStr, vAnInputX, vAnTextareaX As String
+        Dim vAnRadio, vAnCheckbox As String
         Dim vAnRadioArr, vAnCheckboxArr, vAnInputArr, vAnTextareaArr As String()
         Dim Ran As Integer
 
@@ -717,7 +717,6 @@ L0:
 
 
         Dim htmlElems As HtmlElementCollection
-        Dim elem As HtmlElement
         Dim vCnt, x, vAnRadioN, vAnCheckboxN, vAnIputN, vAnTextareaN As Integer
 
         htmlElems = Me.Web1.Document.All
@@ -1178,11 +1177,9 @@ L0:
     ''' </summary>
     Private Sub AnCheck()
         Try
-            Dim vRadio, vCheckbox, vAns As String
-            Dim vRadioArr, vCheckboxArr, vInputArr, vTextareaArr As String()
+            Dim vAns As String
             Dim htmlElems As HtmlElementCollection
-            Dim elem As HtmlElement
-            Dim vCnt, x, vRadion, vCheckboxn, vInputn, vTextaren As Integer
+            Dim vCnt, x, vRadion, vCheckboxn As Integer
             Dim vRs, vCs, vIs, vTs, vSs As String
             Dim vRq As Boolean
 
@@ -1370,13 +1367,11 @@ L0:
     ''' All markers are stripped before the test.
     ''' </summary>
     Private Function AnsSaveCheck() As Boolean
-        Dim vRadion, vCheckboxn, vInputn, vTextaren, vCnt, x, vRadionSub, vCheckNsub As Integer
+        Dim vRadion, vCheckboxn, vCnt, x, vRadionSub, vCheckNsub As Integer
 
-        Dim vInput, vTextarea, vAns As String
-        Dim vChecks() As String
+        Dim vAns As String
         Dim vRs, vCs, vIs, vTs, vSs, vChecks_tmp As String
         Dim htmlElems As HtmlElementCollection
-        Dim elem As HtmlElement
 
 
         vRs = Chr(15)
@@ -1392,8 +1387,6 @@ L0:
 
         htmlElems = Me.Web1.Document.All
         vCnt = htmlElems.Count
-
-        Dim vRequiredN As Integer
 
         Dim vOptName, vOptName_tmp As String
         vOptName_tmp = ""
@@ -1474,7 +1467,7 @@ L0:
     ''' decode only makes a failing round trip raise an error and move to the next attempt.
     ''' </summary>
     Private Function SecReCheck(ByVal vCode As String, ByVal vText As String) As String
-        Dim varTmp, vTmp, vTmp2 As String
+        Dim varTmp, vTmp As String
 
         Try
             varTmp = vSec.secInCode(vCode, vText, pCerCode)
