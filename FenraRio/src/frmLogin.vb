@@ -36,8 +36,8 @@ EndLoad:
 
         Dim Arr() As String
 
-        vUser = Trim(txtUser.Text.ToString)
-        vcode = Trim(txtJumin1.Text.ToString)
+        vUser = Trim(txtUser.Text)
+        vcode = Trim(txtJumin1.Text)
 
         If vUser = "" Or vcode = "" Then
 
@@ -220,9 +220,7 @@ EndOK: MsgBox("에러가 발생하여 로그인 하지 못하였습니다. ", Ms
             pExamID = vexamid
 
 
-            Dim intJuk As Integer = finfoArray.Length
-
-            If intJuk > 0 Then
+            If finfoArray.Length > 0 Then
 
                 For Each s As IO.FileInfo In finfoArray
 
@@ -331,8 +329,6 @@ EndLogin:
             PrevXmlOpen = False
 
         End If
-
-        dView = New DataView
 
         dView = vds.Tables(0).DefaultView
 

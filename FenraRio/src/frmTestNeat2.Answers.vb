@@ -12,8 +12,7 @@ Partial Public Class frmTestNeat2
             Dim vCheckan As String
             Dim vCn1, vCn2, vCn3 As Integer
             Dim ii As Integer
-            Dim vGgg As String
-            Dim rrbo As Boolean
+            Dim vQuSecCode As String
             Dim vDoneStateQz As String
             Dim vDoneStateChoose As String
             Dim vDoneStateText As String
@@ -81,35 +80,35 @@ Partial Public Class frmTestNeat2
                         ' pQuAn keeps the plain answer text. QuestionAn gets the encoded text,
                         ' keyed by that row's QuestionSecCode.
                         pQuAn(vOldStepQu + vCn3 + ii) = vCheckan '目前作答狀況記錄
-                        vGgg = CStr(pExamxmlDS.Tables(3).Rows(vOldStepQu + vCn3 + ii)("QuestionSecCode").ToString)
-                        pExamxmlDS.Tables(3).Rows(vOldStepQu + vCn3 + ii)("QuestionAn") = SecReCheck(vGgg, vCheckan) '儲存作答結果
+                        vQuSecCode = pExamxmlDS.Tables(3).Rows(vOldStepQu + vCn3 + ii)("QuestionSecCode").ToString
+                        pExamxmlDS.Tables(3).Rows(vOldStepQu + vCn3 + ii)("QuestionAn") = SecReCheck(vQuSecCode, vCheckan) '儲存作答結果
                     Next
                 ElseIf vmStyle2 = vmStyle Then
                     For ii = 0 To vmStyle - 1
                         pQuAn(vOldStepQu + vCn3 - ii) = vCheckan '目前作答狀況記錄
-                        vGgg = CStr(pExamxmlDS.Tables(3).Rows(vOldStepQu + vCn3 - ii)("QuestionSecCode").ToString)
-                        pExamxmlDS.Tables(3).Rows(vOldStepQu + vCn3 - ii)("QuestionAn") = SecReCheck(vGgg, vCheckan) '儲存作答結果
+                        vQuSecCode = pExamxmlDS.Tables(3).Rows(vOldStepQu + vCn3 - ii)("QuestionSecCode").ToString
+                        pExamxmlDS.Tables(3).Rows(vOldStepQu + vCn3 - ii)("QuestionAn") = SecReCheck(vQuSecCode, vCheckan) '儲存作答結果
                     Next
                 ElseIf vmStyle2 > 1 And vmStyle2 < vmStyle Then
                     For ii = 0 To vmStyle2 - 1
                         pQuAn(vOldStepQu + vCn3 - ii) = vCheckan '目前作答狀況記錄
-                        vGgg = CStr(pExamxmlDS.Tables(3).Rows(vOldStepQu + vCn3 - ii)("QuestionSecCode").ToString)
-                        pExamxmlDS.Tables(3).Rows(vOldStepQu + vCn3 - ii)("QuestionAn") = SecReCheck(vGgg, vCheckan) '儲存作答結果
+                        vQuSecCode = pExamxmlDS.Tables(3).Rows(vOldStepQu + vCn3 - ii)("QuestionSecCode").ToString
+                        pExamxmlDS.Tables(3).Rows(vOldStepQu + vCn3 - ii)("QuestionAn") = SecReCheck(vQuSecCode, vCheckan) '儲存作答結果
                     Next
                     For ii = 1 To vmStyle - vmStyle2
                         pQuAn(vOldStepQu + vCn3 + ii) = vCheckan '目前作答狀況記錄
-                        vGgg = CStr(pExamxmlDS.Tables(3).Rows(vOldStepQu + vCn3 + ii)("QuestionSecCode").ToString)
-                        pExamxmlDS.Tables(3).Rows(vOldStepQu + vCn3 + ii)("QuestionAn") = SecReCheck(vGgg, vCheckan) '儲存作答結果
+                        vQuSecCode = pExamxmlDS.Tables(3).Rows(vOldStepQu + vCn3 + ii)("QuestionSecCode").ToString
+                        pExamxmlDS.Tables(3).Rows(vOldStepQu + vCn3 + ii)("QuestionAn") = SecReCheck(vQuSecCode, vCheckan) '儲存作答結果
                     Next
                 End If
             Else
                 pQuAn(vOldStepQu + vCn3) = vCheckan '目前作答狀況記錄
-                vGgg = CStr(pExamxmlDS.Tables(3).Rows(vOldStepQu + vCn3)("QuestionSecCode").ToString)
-                pExamxmlDS.Tables(3).Rows(vOldStepQu + vCn3)("QuestionAn") = SecReCheck(vGgg, vCheckan) '儲存作答結果
+                vQuSecCode = pExamxmlDS.Tables(3).Rows(vOldStepQu + vCn3)("QuestionSecCode").ToString
+                pExamxmlDS.Tables(3).Rows(vOldStepQu + vCn3)("QuestionAn") = SecReCheck(vQuSecCode, vCheckan) '儲存作答結果
             End If
             ' The backup runs after the rows are written and before the group advance, so it
             ' records the position the answer came from. Its result is not checked.
-            rrbo = xmlBackup(pStepSe, pStepPa, vPaN, pStepQu, vQuN, vQuNs, pSectionTimeUse)
+            xmlBackup(pStepSe, pStepPa, vPaN, pStepQu, vQuN, vQuNs, pSectionTimeUse)
 
             If vmStyle > 1 Then '前題多題
                 Dim vCsbtn(21) As Button
@@ -158,8 +157,7 @@ Partial Public Class frmTestNeat2
     ''' </summary>
     Private Sub AnCheckSpeaking()
         Try
-            Dim rrbo As Boolean
-            rrbo = xmlBackup(pStepSe, pStepPa, vPaN, pStepQu, vQuN, vQuNs, pSectionTimeUse)
+            xmlBackup(pStepSe, pStepPa, vPaN, pStepQu, vQuN, vQuNs, pSectionTimeUse)
         Catch ex As Exception
         End Try
         If vmStyle > 1 Then '前題多題

@@ -370,7 +370,6 @@ err_:
             Dim vRAAns As String = Chr(16)
             Dim vTA1Ans As String = Chr(17)
             Dim vTA2Ans As String = Chr(18)
-            Dim vCheckTrue As Boolean
             Dim vCheckCol As HtmlElementCollection
             Dim vCheckSum As Integer
 
@@ -502,7 +501,7 @@ err_:
                     pExamxmlDS.Tables(3).Rows(pStepQu + vVirInd).Item("Setup") = vStringAns
                 End If
                 '------------------------------------------------------------------------------------
-                vCheckTrue = xmlBackup(pStepSe, pStepPa, vPaN, pStepQu, vQuN, vQuNs, vTicksA)
+                xmlBackup(pStepSe, pStepPa, vPaN, pStepQu, vQuN, vQuNs, vTicksA)
             Catch ex As Exception
                 ' If saving fails, the question is marked unanswered and the candidate is sent
                 ' back to the part's first question.

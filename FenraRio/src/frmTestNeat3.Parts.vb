@@ -85,10 +85,9 @@ Partial Public Class frmTestNeat3
                                       btnPart6, btnPart7, btnPart8, btnPart9, btnPart10, _
                                       btnPart11, btnPart12, btnPart13}
         Dim vi As Integer
-        Dim vImst As Integer = vPartButtons.Length
 
-        ReDim vPartCounts(0 To vImst - 1)
-        For vi = 0 To vImst - 1
+        ReDim vPartCounts(0 To vPartButtons.Length - 1)
+        For vi = 0 To vPartButtons.Length - 1
             AddHandler vPartButtons(vi).Click, AddressOf btnPart_Click
         Next
         '-----------------------------------------------------------------------
@@ -100,8 +99,7 @@ Partial Public Class frmTestNeat3
                                 btnQu16, btnQu17, btnQu18, btnQu19, btnQu20, _
                                 btnQu21, btnQu22}
         Dim vj As Integer
-        Dim vjmst As Integer = vQuButtons.Length
-        For vj = 0 To vjmst - 1
+        For vj = 0 To vQuButtons.Length - 1
             AddHandler vQuButtons(vj).Click, AddressOf btnQu_Click
         Next
         '-----------------------------------------------------------------------

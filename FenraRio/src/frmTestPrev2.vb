@@ -890,62 +890,61 @@ L0:
 #Region "Answer"
     Private Sub AnCheck()
         Dim Z1 As Integer
-        Dim Z2 As Integer = 0
-        Dim Z3 As Integer = 0
-        Dim Z4 As Integer
+        Dim vCheckboxN As Integer = 0
+        Dim vRadioN As Integer = 0
+        Dim vElCount As Integer
         Dim X As Integer
-        Dim An As String
-        Dim An2 As String
-        Dim AnBool As Boolean
+        Dim vAns As String
+        Dim vQuSecCode As String
         ' Each answer group starts with its own control character: 15 for radio, 16 for checkbox,
         ' 17 for text and 18 for textarea. Text and textarea entries are also terminated by
         ' theirs.
-        Dim An1 As String = Chr(15)
-        Dim An2_1 As String = Chr(16)
-        Dim An3 As String = Chr(17)
-        Dim An4 As String = Chr(18)
+        Dim vRadioAns As String = Chr(15)
+        Dim vCheckboxAns As String = Chr(16)
+        Dim vTextAns As String = Chr(17)
+        Dim vTextareaAns As String = Chr(18)
 
         Dim elements As HtmlElementCollection
 
         elements = Web1.Document.All
 
-        Z4 = elements.Count
+        vElCount = elements.Count
         Try
-            For Z1 = 0 To Z4 - 1
+            For Z1 = 0 To vElCount - 1
                 ' Radio and checkbox choices are recorded as 1-based positions counted over the
                 ' whole page, not per group. Example: the 2nd and 3rd checkboxes checked give
                 ' "2,3" once the trailing comma is removed.
                 If elements(Z1).GetAttribute("type") = "radio" Then
-                    Z3 = Z3 + 1
+                    vRadioN = vRadioN + 1
                     If LCase(elements(Z1).GetAttribute("checked").ToString) = "true" Or LCase(elements(Z1).GetAttribute("checked").ToString) = "on" Then
-                        An1 = An1 & Z3 & ","
+                        vRadioAns = vRadioAns & vRadioN & ","
                     End If
                 ElseIf elements(Z1).GetAttribute("type") = "checkbox" Then
-                    Z2 = Z2 + 1
+                    vCheckboxN = vCheckboxN + 1
                     If LCase(elements(Z1).GetAttribute("checked").ToString) = "true" Or LCase(elements(Z1).GetAttribute("checked").ToString) = "on" Then
-                        An2_1 = An2_1 & Z2 & ","
+                        vCheckboxAns = vCheckboxAns & vCheckboxN & ","
                     End If
                 ElseIf elements(Z1).GetAttribute("type") = "text" Then
-                    An3 = An3 & elements(Z1).GetAttribute("value") & Chr(17)
+                    vTextAns = vTextAns & elements(Z1).GetAttribute("value") & Chr(17)
                 ElseIf elements(Z1).GetAttribute("type") = "textarea" Then
-                    An4 = An4 & elements(Z1).InnerText & Chr(18)
+                    vTextareaAns = vTextareaAns & elements(Z1).InnerText & Chr(18)
                 End If
             Next
 
-            If An1 <> "" Then
-                If Strings.Right(An1, 1) = "," Then An1 = Strings.Left(An1, Len(An1) - 1)
+            If vRadioAns <> "" Then
+                If Strings.Right(vRadioAns, 1) = "," Then vRadioAns = Strings.Left(vRadioAns, Len(vRadioAns) - 1)
             End If
 
-            If An2_1 <> "" Then
-                If Strings.Right(An2_1, 1) = "," Then An2_1 = Strings.Left(An2_1, Len(An2_1) - 1)
+            If vCheckboxAns <> "" Then
+                If Strings.Right(vCheckboxAns, 1) = "," Then vCheckboxAns = Strings.Left(vCheckboxAns, Len(vCheckboxAns) - 1)
             End If
 
             ' A text group holding only separators or blanks is dropped, so that empty inputs do
             ' not count as an answer.
-            If Trim(Replace(An3, Chr(17), "")) = "" Then An3 = ""
-            If Trim(Replace(An4, Chr(18), "")) = "" Then An4 = ""
+            If Trim(Replace(vTextAns, Chr(17), "")) = "" Then vTextAns = ""
+            If Trim(Replace(vTextareaAns, Chr(18), "")) = "" Then vTextareaAns = ""
 
-            An = An1 & Chr(15) & An2_1 & Chr(16) & An3 & An4
+            vAns = vRadioAns & Chr(15) & vCheckboxAns & Chr(16) & vTextAns & vTextareaAns
             ' This turns the 1-based shuffled position into a 0-based offset within the section.
             ' Example: earlier parts hold 4 questions, this part holds 5, and vRandList(0) = 3.
             ' Then vQuAllN = 9 and X = 9 - 5 + 3 - 1 = 6, the 7th question of the section.
@@ -954,7 +953,7 @@ L0:
 
             ' If nothing remains besides the group markers, an empty string is stored, so the
             ' question stays unanswered and its button stays off.
-            If Trim(Replace(An, Chr(15), "").Replace(Chr(16), "")) = "" Then An = ""
+            If Trim(Replace(vAns, Chr(15), "").Replace(Chr(16), "")) = "" Then vAns = ""
 
             ' A grouped item fills vmStyle consecutive rows with the same answer. vmStyle2 is the
             ' current row's 1-based position in the group. Example: vmStyle = 3 and vmStyle2 = 2
@@ -963,35 +962,35 @@ L0:
             If vmStyle > 1 Then
                 If vmStyle2 = 1 Then
                     For Z1 = 0 To vmStyle - 1
-                        pQuAn(vOldStepQu + X + Z1) = An
-                        An2 = pExamxmlDS.Tables(3).Rows(vOldStepQu + X + Z1).Item("QuestionSecCode").ToString
-                        pExamxmlDS.Tables(3).Rows(vOldStepQu + X + Z1).Item("QuestionAn") = SecReCheck(An2, An)
+                        pQuAn(vOldStepQu + X + Z1) = vAns
+                        vQuSecCode = pExamxmlDS.Tables(3).Rows(vOldStepQu + X + Z1).Item("QuestionSecCode").ToString
+                        pExamxmlDS.Tables(3).Rows(vOldStepQu + X + Z1).Item("QuestionAn") = SecReCheck(vQuSecCode, vAns)
                     Next Z1
                 ElseIf vmStyle2 = vmStyle Then
                     For Z1 = 0 To vmStyle - 1
-                        pQuAn(vOldStepQu + X - Z1) = An
-                        An2 = pExamxmlDS.Tables(3).Rows(vOldStepQu + X - Z1).Item("QuestionSecCode").ToString
-                        pExamxmlDS.Tables(3).Rows(vOldStepQu + X - Z1).Item("QuestionAn") = SecReCheck(An2, An)
+                        pQuAn(vOldStepQu + X - Z1) = vAns
+                        vQuSecCode = pExamxmlDS.Tables(3).Rows(vOldStepQu + X - Z1).Item("QuestionSecCode").ToString
+                        pExamxmlDS.Tables(3).Rows(vOldStepQu + X - Z1).Item("QuestionAn") = SecReCheck(vQuSecCode, vAns)
                     Next Z1
                 ElseIf vmStyle2 > 1 And vmStyle2 < vmStyle Then
                     For Z1 = 0 To vmStyle2 - 1
-                        pQuAn(vOldStepQu + X - Z1) = An
-                        An2 = pExamxmlDS.Tables(3).Rows(vOldStepQu + X - Z1).Item("QuestionSecCode").ToString
-                        pExamxmlDS.Tables(3).Rows(vOldStepQu + X - Z1).Item("QuestionAn") = SecReCheck(An2, An)
+                        pQuAn(vOldStepQu + X - Z1) = vAns
+                        vQuSecCode = pExamxmlDS.Tables(3).Rows(vOldStepQu + X - Z1).Item("QuestionSecCode").ToString
+                        pExamxmlDS.Tables(3).Rows(vOldStepQu + X - Z1).Item("QuestionAn") = SecReCheck(vQuSecCode, vAns)
                     Next Z1
                     For Z1 = 1 To vmStyle - vmStyle2
-                        pQuAn(vOldStepQu + X + Z1) = An
-                        An2 = pExamxmlDS.Tables(3).Rows(vOldStepQu + X + Z1).Item("QuestionSecCode").ToString
-                        pExamxmlDS.Tables(3).Rows(vOldStepQu + X + Z1).Item("QuestionAn") = SecReCheck(An2, An)
+                        pQuAn(vOldStepQu + X + Z1) = vAns
+                        vQuSecCode = pExamxmlDS.Tables(3).Rows(vOldStepQu + X + Z1).Item("QuestionSecCode").ToString
+                        pExamxmlDS.Tables(3).Rows(vOldStepQu + X + Z1).Item("QuestionAn") = SecReCheck(vQuSecCode, vAns)
                     Next Z1
                 End If
             Else
-                pQuAn(vOldStepQu + X) = An
-                An2 = pExamxmlDS.Tables(3).Rows(vOldStepQu + X).Item("QuestionSecCode").ToString
-                pExamxmlDS.Tables(3).Rows(vOldStepQu + X).Item("QuestionAn") = SecReCheck(An2, An)
+                pQuAn(vOldStepQu + X) = vAns
+                vQuSecCode = pExamxmlDS.Tables(3).Rows(vOldStepQu + X).Item("QuestionSecCode").ToString
+                pExamxmlDS.Tables(3).Rows(vOldStepQu + X).Item("QuestionAn") = SecReCheck(vQuSecCode, vAns)
             End If
 
-            AnBool = xmlBackup(pStepSe, pStepPa, vPaN, pStepQu, vQuN, vQuNs, pSectionTimeUse)
+            xmlBackup(pStepSe, pStepPa, vPaN, pStepQu, vQuN, vQuNs, pSectionTimeUse)
 
             If vmStyle > 1 Then
                 Dim vButtonQ(17) As Button
@@ -1030,12 +1029,11 @@ L0:
     End Sub
 
     Private Sub AnCheckSpeaking()
-        Dim AnBool As Boolean
         Dim X As Integer
         Try
             ' Only progress is saved here. The speaking answer's file name was already stored by
             ' ChangQu.
-            AnBool = xmlBackup(pStepSe, pStepPa, vPaN, pStepQu, vQuN, vQuNs, pSectionTimeUse)
+            xmlBackup(pStepSe, pStepPa, vPaN, pStepQu, vQuN, vQuNs, pSectionTimeUse)
         Catch ex1 As Exception
         End Try
 

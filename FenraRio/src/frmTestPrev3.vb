@@ -1181,7 +1181,6 @@ L0:
             Dim htmlElems As HtmlElementCollection
             Dim vCnt, x, vRadion, vCheckboxn As Integer
             Dim vRs, vCs, vIs, vTs, vSs As String
-            Dim vRq As Boolean
 
             vRs = Chr(15)
             vCs = Chr(16)
@@ -1298,7 +1297,7 @@ L0:
 
             ' The backup runs after the answer is written and before the group skip below, so it
             ' records the position of the shown question.
-            vRq = xmlBackup(pStepSe, pStepPa, vPaN, pStepQu, vQuN, vQuNs, pSectionTimeUse)
+            xmlBackup(pStepSe, pStepPa, vPaN, pStepQu, vQuN, vQuNs, pSectionTimeUse)
 
             If vmStyle > 1 Then
                 Dim btnQu(17) As Button

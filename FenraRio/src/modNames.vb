@@ -107,8 +107,8 @@ er:
 #Region "xml 문서생성 새로 하는걸로 수정"
     Function xmlBackup(ByVal vUseSection As Integer, ByVal vUsePart As Integer, ByVal vUsePartN As Integer, ByVal vUseQuestion As Integer, ByVal vUseQuestionN As Integer, ByVal vUseQuestionNS As Integer, ByVal vUseTime As Integer) As Boolean
 
-        Dim Tx As String
-        Dim www As New securecode.clsSecure
+        Dim vXml As String
+        Dim vSec As New securecode.clsSecure
 
         Try
             ' Assumes pExamxmlDS is already loaded with a first table whose first row has these
@@ -127,9 +127,9 @@ er:
             ' copy goes to E1_S2.nfo in the same folder.
             pExamxmlDS.WriteXml(pExSaveOutput & "\" & pExamID & "_" & pTestSecCode & ".xml")
             Dim mReader As System.IO.TextReader = New System.IO.StreamReader(pExSaveOutput & "\" & pExamID & "_" & pTestSecCode & ".xml")
-            Tx = mReader.ReadToEnd()
+            vXml = mReader.ReadToEnd()
 
-            Tx = www.secInCode(pTestSecCode, Tx, pCerCode)
+            vXml = vSec.secInCode(pTestSecCode, vXml, pCerCode)
 
             ' The reader must be closed before the plain .xml is deleted below, because deleting a
             ' file that is still open fails.
@@ -138,7 +138,7 @@ er:
 
             ' False overwrites any earlier .nfo, so only the latest progress is kept.
             Dim mWriter As System.IO.TextWriter = New System.IO.StreamWriter(pExSaveOutput & "\" & pExamID & "_" & pTestSecCode & ".nfo", False)
-            mWriter.WriteLine(Tx)
+            mWriter.WriteLine(vXml)
             mWriter.Flush()
             mWriter.Close()
             mWriter = Nothing
@@ -160,10 +160,9 @@ er:
     Public Function incodeTestKind(ByVal vKind As String) As String
         '' 1 - general, teens - 3,  j2 - 4,  j1 - 5,  kids - 6
 
-        Dim IT1 As String = LCase(vKind)
         ' Matching ignores case, so "Teens" gives "3". There is no code 2. Unknown kinds such as
         ' "research" are returned unchanged, with their original case.
-        Select Case IT1
+        Select Case LCase(vKind)
             Case "general"
                 Return "1"
             Case "teens"
