@@ -5,13 +5,9 @@ Public Class clsWebTag
     ''' occurrence of pLocalTemp for pLocalTemp2 before the content is embedded.
     ''' </summary>
     Public Function WebTag(ByVal bodyText As String) As String
-        Dim rval As String
-
-        rval = Header() + _
+        Return Header() + _
                Replace(bodyText, pLocalTemp, pLocalTemp2) + _
                Under()
-
-        Return rval
     End Function
 
 

@@ -62,11 +62,11 @@ Public Class frmTestPrevRe
     End Sub
     Private Function PrevZipOpen() As Boolean
         On Error GoTo Err_PrevZipOpen
-        Dim File1 As String
-        Dim A As String
+        Dim SourceFileNamePath As String
+        Dim DestinationPath As String
         Dim zfile As C1.C1Zip.C1ZipFile
         Dim zEntries As C1.C1Zip.C1ZipEntry
-        Dim topFolder As String
+        Dim sNum As String
         Dim baseFolder As String
         Dim entryPath As String
 
@@ -88,30 +88,30 @@ Public Class frmTestPrevRe
             Return False
         Else
             ' The archive password is chosen by the number after "_". For example, "A_3.zip" gives
-            ' topFolder "3" and uses pzipPass(2). A name that is not numeric, or an index out of
+            ' sNum "3" and uses pzipPass(2). A name that is not numeric, or an index out of
             ' range, jumps to the error handler and returns False.
-            topFolder = Mid(vExZipName, InStr(vExZipName, "_") + 1)
-            topFolder = Strings.Left(topFolder, InStrRev(topFolder, ".") - 1)
+            sNum = Mid(vExZipName, InStr(vExZipName, "_") + 1)
+            sNum = Strings.Left(sNum, InStrRev(sNum, ".") - 1)
         End If
 
-        File1 = pExSaveLocation & "\" & pWebFile
-        A = pExSaveLocation & "\temp\"
+        SourceFileNamePath = pExSaveLocation & "\" & pWebFile
+        DestinationPath = pExSaveLocation & "\temp\"
 
         zfile = New C1.C1Zip.C1ZipFile
 
-        zfile.Open(File1)
-        zfile.Password = pzipPass(topFolder - 1)
+        zfile.Open(SourceFileNamePath)
+        zfile.Password = pzipPass(sNum - 1)
 
-        baseFolder = System.IO.Path.GetFullPath(A)
+        baseFolder = System.IO.Path.GetFullPath(DestinationPath)
 
         For Each zEntries In zfile.Entries
             ' Zero-size entries, such as folder entries, are not extracted.
             If zEntries.SizeUncompressed > 0 Then
-                entryPath = System.IO.Path.GetFullPath(A & zEntries.FileName)
+                entryPath = System.IO.Path.GetFullPath(DestinationPath & zEntries.FileName)
                 ' Only entries whose full path stays under the temp folder are extracted. Any
                 ' other entry is skipped without an error.
                 If entryPath.StartsWith(baseFolder, StringComparison.OrdinalIgnoreCase) Then
-                    zfile.Entries.Extract(zEntries.FileName, A & zEntries.FileName)
+                    zfile.Entries.Extract(zEntries.FileName, DestinationPath & zEntries.FileName)
                 End If
             End If
         Next zEntries
@@ -130,7 +130,7 @@ Err_PrevZipOpen:
         Dim workDv1 As System.Data.DataView
         Dim workDv2 As System.Data.DataView
         Dim workDv3 As System.Data.DataView
-        Dim topFolder As String
+        Dim sNum As String
         Dim M_Str As String
         Dim secTextCode As String
         Dim sectionText As String
@@ -156,15 +156,15 @@ Err_PrevZipOpen:
         vExXmlName = pUseFileXml
 
         '문제 파일을 Load 시킨다.
-        topFolder = Mid(vExXmlName, InStr(vExXmlName, "_") + 1)
+        sNum = Mid(vExXmlName, InStr(vExXmlName, "_") + 1)
         ' This takes the text up to the first dot, so "A_3.nfo" gives "3". The result is used as
         ' the decryption code for the whole file.
-        topFolder = Strings.Left(topFolder, InStr(topFolder, ".") - 1)
+        sNum = Strings.Left(sNum, InStr(sNum, ".") - 1)
 
         '문제 정보를 출력 한다.
         TextReader = New System.IO.StreamReader(pExSaveLocation & "\temp\" & vExXmlName)
         M_Str = TextReader.ReadToEnd
-        M_Str = scode.secDeCode(topFolder, M_Str, pCerCode)
+        M_Str = scode.secDeCode(sNum, M_Str, pCerCode)
         TextReader.Close()
         TextReader = Nothing
 
