@@ -89,7 +89,7 @@ Partial Public Class frmTestNeat3
         Dim vCharAn As String = Chr(15) '<<답 코드(label value 속성)
         Dim vCharAns As String = Chr(16) '<<답 코드(checkbox 속성)
         Dim vCharText As String = Chr(17) '<<텍스트(input type=text) 입력값
-        Dim vCharTextAreara As String = Chr(18) '<<텍스트 입력값
+        Dim vCharTextArea As String = Chr(18) '<<텍스트 입력값
 
         Dim vNx As Integer
         Dim vC1 As Integer
@@ -160,9 +160,9 @@ Partial Public Class frmTestNeat3
             ElseIf vElCo(vNx).GetAttribute("type") = "text" And LCase(vElCo(vNx).Name) <> "wordn" And LCase(vElCo(vNx).Name) <> "wordlen" Then '◎ [주관식[1줄입력] 문제]
                 vCharText = vCharText & vElCo(vNx).GetAttribute("value") & Chr(17)
             ElseIf vElCo(vNx).GetAttribute("type") = "textarea" And LCase(vElCo(vNx).Name) <> "wordn" And LCase(vElCo(vNx).Name) <> "wordlen" Then '◎ [주관식[다줄입력] 문제]
-                vCharTextAreara = vCharTextAreara & vElCo(vNx).InnerText & Chr(18)
+                vCharTextArea = vCharTextArea & vElCo(vNx).InnerText & Chr(18)
             ElseIf vElCo(vNx).GetAttribute("type") = "textarea" Then '◎ [듣고 쓰기 문제]
-                vCharTextAreara = vCharTextAreara & vElCo(vNx).InnerText & Chr(18)
+                vCharTextArea = vCharTextArea & vElCo(vNx).InnerText & Chr(18)
             End If
         Next vNx
 
@@ -184,11 +184,11 @@ Partial Public Class frmTestNeat3
             vCharText = ""
         End If
 
-        If Trim(Replace(vCharTextAreara, Chr(18), "")) = "" Then
-            vCharTextAreara = ""
+        If Trim(Replace(vCharTextArea, Chr(18), "")) = "" Then
+            vCharTextArea = ""
         End If
 
-        vAnTemp = Trim(vCharAn & vCharAns & vCharText & vCharTextAreara)
+        vAnTemp = Trim(vCharAn & vCharAns & vCharText & vCharTextArea)
         ' An answer counts as present only if something remains after the marker characters 15 to
         ' 19 are stripped, so markers alone or blank text give False.
         vAnTemp = Replace(vAnTemp, Chr(15), "").Replace(Chr(16), "").Replace(Chr(17), "").Replace(Chr(18), "").Replace(Chr(19), "")
