@@ -58,6 +58,7 @@ Public Class NeatReadingTests
         Assert.True(WaitFor(Function() Application.OpenForms.OfType(Of frmTestNeat3).Any()))
         Dim f As frmTestNeat3 = Application.OpenForms.OfType(Of frmTestNeat3).Single()
         Click(f.picGoNext)
+        Assert.True(WaitFor(Function() Inputs(Of RadioButton)(f.Web1).Count > 0))
         Return f
     End Function
 
