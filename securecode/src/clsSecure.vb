@@ -22,11 +22,11 @@ Public Class clsSecure
         End If
     End Function
     Private Function inSec1(ByVal vint As Integer, ByVal vcode As String) As String
-        Dim ivkey As String = PassCode & vint
+        Dim password As String = PassCode & vint
         Dim rijndael As New RijndaelManaged
         Dim plaintext As Byte() = System.Text.Encoding.Unicode.GetBytes(vcode)
-        Dim salttext() As Byte = System.Text.Encoding.ASCII.GetBytes(ivkey.Length.ToString)
-        Dim derivedPassword As New PasswordDeriveBytes(ivkey, salttext)
+        Dim salttext() As Byte = System.Text.Encoding.ASCII.GetBytes(password.Length.ToString)
+        Dim derivedPassword As New PasswordDeriveBytes(password, salttext)
         Dim encryptor As ICryptoTransform = rijndael.CreateEncryptor(derivedPassword.GetBytes(32), derivedPassword.GetBytes(16))
         Dim memoryStream As New MemoryStream()
         Dim cryptoStream As New CryptoStream(memoryStream, encryptor, CryptoStreamMode.Write)
@@ -39,24 +39,22 @@ Public Class clsSecure
         memoryStream.Close()
         cryptoStream.Close()
 
-        Dim cipherText2 As String = Convert.ToBase64String(ciphertext)
-        Return cipherText2
+        Return Convert.ToBase64String(ciphertext)
     End Function
     Private Function deSec1(ByVal vint As Integer, ByVal vcode As String) As String
-        Dim ivkey As String = PassCode & vint
+        Dim password As String = PassCode & vint
         Dim rijndael As New RijndaelManaged
-        Dim plaintext As Byte() = Convert.FromBase64String(vcode)
-        Dim salttext() As Byte = System.Text.Encoding.ASCII.GetBytes(ivkey.Length.ToString)
-        Dim derivedPassword As New PasswordDeriveBytes(ivkey, salttext)
+        Dim ciphertext As Byte() = Convert.FromBase64String(vcode)
+        Dim salttext() As Byte = System.Text.Encoding.ASCII.GetBytes(password.Length.ToString)
+        Dim derivedPassword As New PasswordDeriveBytes(password, salttext)
         Dim decryptor As ICryptoTransform = rijndael.CreateDecryptor(derivedPassword.GetBytes(32), derivedPassword.GetBytes(16))
-        Dim memoryStream As New MemoryStream(plaintext)
+        Dim memoryStream As New MemoryStream(ciphertext)
         Dim cryptoStream As New CryptoStream(memoryStream, decryptor, CryptoStreamMode.Read)
-        Dim plaintextBytes(plaintext.Length) As Byte
+        Dim plaintextBytes(ciphertext.Length) As Byte
         Dim decryptedByteCount As Integer = cryptoStream.Read(plaintextBytes, 0, plaintextBytes.Length)
         memoryStream.Close()
         cryptoStream.Close()
-        Dim cipherText2 As String = Encoding.Unicode.GetString(plaintextBytes, 0, decryptedByteCount)
-        Return cipherText2
+        Return Encoding.Unicode.GetString(plaintextBytes, 0, decryptedByteCount)
     End Function
     Public Function FileIncode(ByVal filename As String) As Boolean
         If IO.File.Exists(filename) = False Then Return False
