@@ -1,7 +1,7 @@
 ' Plain stand-in for the Windows Media Player ActiveX control (AxWMPLib, WMPLib), which can't run
 ' here: play() raises playing (3), then after the media's length (a WAV's length, about one second
 ' for a file it can't read) media ended (8) and stopped (1), on the form's thread. With no media
-' (an empty playlist), play() does nothing.
+' (an empty playlist), play() does nothing. Disposed with its form, it stops.
 Imports System.ComponentModel
 Imports NAudio.Wave
 
@@ -132,6 +132,11 @@ Namespace AxWMPLib
                 End Get
             End Property
         End Class
+
+        Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+            ending.Dispose()
+            MyBase.Dispose(disposing)
+        End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
